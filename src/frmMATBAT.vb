@@ -638,10 +638,10 @@ Public Class frmMATBAT
     ' The list and the map are rebuilt together so that their indexes stay aligned.
     diGroup.Clear()
 
-    ' "全件" (strGroupPath equal to the root) first lists the top level of the exe's bat folder. It
-    ' then lists every subfolder under the root at any depth, one section per folder.
+    ' "全件" (strGroupPath equal to the root) first lists the top level of the root. It then lists
+    ' every subfolder under the root at any depth, one section per folder.
     If strGroupPath = strFolderPath Then
-      Dim dirInfoExeFolder As New System.IO.DirectoryInfo(strExeFilePath + "\bat")
+      Dim dirInfoExeFolder As New System.IO.DirectoryInfo(strFolderPath)
       For Each strType As String In lstExtensions
         ' The search text is used as a file-name prefix. For example, "ab" with extension "bat"
         ' becomes the pattern "ab*.bat".

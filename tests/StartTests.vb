@@ -1,0 +1,28 @@
+''' <summary>The program started as the README starts it, in the working folder.</summary>
+Public Class StartTests : Inherits WindowTest
+
+    Private Function Start() As Process
+        Return Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppContext.BaseDirectory, "まとめてバッチ.exe") & """") With {
+            .UseShellExecute = False, .WorkingDirectory = Dir})
+    End Function
+
+    <Theory>
+    <InlineData("1", True)>
+    <InlineData("0", False)>
+    Public Sub SecondStartEndsAtOnceOnlyWhenMultiStartIsBanned(disMltFlg As String, secondEnds As Boolean)
+        Write("cfg/Setting.xml", "<root><Setting><xxxxxxx><disMltFlg>" & disMltFlg & "</disMltFlg></xxxxxxx></Setting></root>")
+        Dim first = Start()
+        Dim second As Process = Nothing
+        Try
+            Threading.Thread.Sleep(4000)
+            second = Start()
+            Assert.Equal(secondEnds, second.WaitForExit(6000))
+            Assert.False(first.HasExited)
+        Finally
+            For Each p In {first, second}
+                If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill()
+            Next
+        End Try
+    End Sub
+
+End Class
