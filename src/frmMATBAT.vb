@@ -907,8 +907,8 @@ Public Class frmMATBAT
     hstTmp = clsLibrary.comXML.ReadXML(hstPath, hstPName + "/" + hstREPID)
 
     Call CheckHistoryValue(hstTmp)
-    ' An empty stored value gives a single empty entry, which LoadHistory skips.
-    lstHistory = New List(Of String)(hstTmp.Item(hstFolderName).Split(New Char() {"|"c}))
+    ' Empty entries are dropped, so an empty stored value gives an empty list.
+    lstHistory = New List(Of String)(hstTmp.Item(hstFolderName).Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries))
 
   End Sub
 
