@@ -25,4 +25,13 @@ Public Class StartTests : Inherits WindowTest
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HelpFileIsBesideTheProgramWithItsPage()
+        Dim chmls = Process.Start(New ProcessStartInfo("chmls", "list """ & Path.Combine(AppContext.BaseDirectory, "まとめてバッチ.chm") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim listing = chmls.StandardOutput.ReadToEnd()
+        chmls.WaitForExit()
+        Assert.Contains("/index.html", listing)
+    End Sub
+
 End Class
