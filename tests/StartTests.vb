@@ -14,7 +14,11 @@ Public Class StartTests : Inherits WindowTest
         Dim first = Start()
         Dim second As Process = Nothing
         Try
-            Threading.Thread.Sleep(4000)
+            ' The first window has loaded once it has made its history file.
+            Dim waited = Stopwatch.StartNew()
+            While Not File.Exists(Path.Combine(Dir, "history", "History.xml")) AndAlso waited.Elapsed.TotalSeconds < 30
+                Threading.Thread.Sleep(200)
+            End While
             second = Start()
             Assert.Equal(secondEnds, second.WaitForExit(6000))
             Assert.False(first.HasExited)
