@@ -72,7 +72,7 @@ Public Class RunTests : Inherits WindowTest
         Run(Main.btnExec, Click("OK"))
         Main.lvHistory.Items(1).Selected = True
         Assert.Equal(Hello, Main.tboxBat.Text)
-        Answer(AddressOf Main.btnDelete.PerformClick)
+        Assert.Empty(Answer(AddressOf Main.btnDelete.PerformClick))
         Assert.True(File.Exists(Path.Combine(Dir, "history", first)))
         File.WriteAllText(bat, "changed")
         Run(Main.btnExec, Click("OK"))

@@ -25,12 +25,11 @@ Public MustInherit Class WindowTest : Implements IDisposable
     End Function
 
     ''' <summary>Opens the main window, as the start does.</summary>
-    Protected Function Open() As frmMATBAT
+    Protected Sub Open()
         Main = Global.まとめてバッチ.My.MyProject.Forms.frmMATBAT
         Main.Show()
         Application.DoEvents()
-        Return Main
-    End Function
+    End Sub
 
     ''' <summary>Writes a file under the working folder as Shift-JIS; executable makes it runnable here.</summary>
     Protected Function Write(name As String, text As String, Optional executable As Boolean = False) As String
@@ -49,11 +48,12 @@ Public MustInherit Class WindowTest : Implements IDisposable
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.Visible AndAlso Not seen.Contains(f) AndAlso said.Count < answers.Length Then
+                    If f.Visible AndAlso Not seen.Contains(f) Then
                         seen.Add(f)
                         Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         said.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
-                        Dim answerOf = answers(said.Count - 1)
+                        ' A window no answer was given for is closed, so the test fails instead of waiting.
+                        Dim answerOf = If(said.Count <= answers.Length, answers(said.Count - 1), Sub(x As Form) x.Close())
                         f.BeginInvoke(Sub() answerOf(f))
                     End If
                 Next
