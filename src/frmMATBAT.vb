@@ -719,8 +719,8 @@ Public Class frmMATBAT
     End If
 
     Dim strResult As String
-    ' RichTextBox text uses LF line breaks, so they are turned back into CRLF before writing.
-    strResult = tboxBat.Text.Replace(vbLf, vbCrLf)
+    ' RichTextBox text may hold LF or CRLF line breaks, so each becomes one CRLF before writing.
+    strResult = tboxBat.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
     'ファイル保存
     System.IO.File.WriteAllText(inFileName, strResult, System.Text.Encoding.GetEncoding("Shift-JIS"))
     Call ChangeStatetboxBat(0, False)
@@ -739,7 +739,7 @@ Public Class frmMATBAT
     strResult = clsLibrary.comfunc.SaveFD(inFolder, strFileName, lstExtensions)
 
     If Not strResult = "" Then
-      Dim saveData As String = tboxBat.Text.Replace(vbLf, vbCrLf)
+      Dim saveData As String = tboxBat.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
       'ファイル保存
       System.IO.File.WriteAllText(strResult, saveData, System.Text.Encoding.GetEncoding("Shift-JIS"))
       Call ChangeStatetboxBat(0, True)
@@ -757,7 +757,7 @@ Public Class frmMATBAT
     If Not System.IO.Directory.Exists(inFolderPath) Then
       System.IO.Directory.CreateDirectory(inFolderPath)
     End If
-    Dim saveData As String = tboxBat.Text.Replace(vbLf, vbCrLf)
+    Dim saveData As String = tboxBat.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
     'ファイル保存
     System.IO.File.WriteAllText(inFolderPath + "\" + inFileName, saveData, System.Text.Encoding.GetEncoding("Shift-JIS"))
   End Sub

@@ -90,15 +90,15 @@ Public Class MainWindowTests : Inherits WindowTest
 
     <Fact>
     Public Sub EditAsksThenOverwrites()
-        Dim bat = Write("bat/a.bat", "echo 1")
+        Dim bat = Write("bat/a.bat", "echo one" & vbCrLf & "echo two" & vbCrLf)
         Open()
         Main.lbBat.SelectedItem = "a.bat"
         Main.btnModify.PerformClick()
-        Main.tboxBat.Text = "echo 2"
+        Main.tboxBat.AppendText("echo three")
         Assert.Equal({"'a.bat'への変更を保存しますか？"}, Answer(AddressOf Main.btnSave.PerformClick, Click("No")))
-        Assert.Equal("echo 1", File.ReadAllText(bat))
+        Assert.Equal("echo one" & vbCrLf & "echo two" & vbCrLf, File.ReadAllText(bat))
         Answer(AddressOf Main.tsmSave.PerformClick, Click("Yes"))
-        Assert.Equal("echo 2", File.ReadAllText(bat))
+        Assert.Equal("echo one" & vbCrLf & "echo two" & vbCrLf & "echo three", File.ReadAllText(bat))
         Assert.True(Main.tboxBat.ReadOnly)
     End Sub
 
