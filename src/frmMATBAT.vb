@@ -172,8 +172,9 @@ Public Class frmMATBAT
     Call btnModify.PerformClick()
   End Sub
   Private Sub tsmSave_Click(sender As Object, e As EventArgs) Handles tsmSave.Click
-    ' When no file is selected, the menu save falls back to Save As in the current group.
-    If Not strBatPath = "" Then
+    ' When no file is selected, or a history copy is, the menu save falls back to Save As in the
+    ' current group.
+    If Not strBatPath = "" AndAlso intHistoryFlg = 0 Then
       Call SaveOverWrite(strBatPath)
     Else
       Call SaveAs(strGroupPath)
@@ -262,10 +263,10 @@ Public Class frmMATBAT
     If Not strBatPath = "" Then
       Select Case intHistoryFlg
         Case 0
-          If Not ((IO.Path.GetExtension(strBatPath) = ".bat" Or
-                   IO.Path.GetExtension(strBatPath) = ".cmd" Or
-                   IO.Path.GetExtension(strBatPath) = ".reg" Or
-                   IO.Path.GetExtension(strBatPath) = ".txt")) Then
+          If Not ((LCase(IO.Path.GetExtension(strBatPath)) = ".bat" Or
+                   LCase(IO.Path.GetExtension(strBatPath)) = ".cmd" Or
+                   LCase(IO.Path.GetExtension(strBatPath)) = ".reg" Or
+                   LCase(IO.Path.GetExtension(strBatPath)) = ".txt")) Then
             Exit Sub
           End If
           intEditFlg = 2
@@ -274,9 +275,9 @@ Public Class frmMATBAT
           ' A history copy of a .reg file cannot be edited. Editing a history entry switches to
           ' mode 1, so saving goes through SaveAs and running uses the temp file, leaving the
           ' history copy untouched.
-          If Not ((IO.Path.GetExtension(strBatPath) = ".bat" Or
-                   IO.Path.GetExtension(strBatPath) = ".cmd" Or
-                   IO.Path.GetExtension(strBatPath) = ".txt")) Then
+          If Not ((LCase(IO.Path.GetExtension(strBatPath)) = ".bat" Or
+                   LCase(IO.Path.GetExtension(strBatPath)) = ".cmd" Or
+                   LCase(IO.Path.GetExtension(strBatPath)) = ".txt")) Then
             Exit Sub
           End If
           intEditFlg = 1
@@ -396,9 +397,10 @@ Public Class frmMATBAT
       Call ChangeStateExecBtn(0)
     End If
 
-    ' Index 0 is the "全件" row inserted by LoadFolder, and it keeps strGroupPath at the root.
+    ' Index 0 is the "全件" row inserted by LoadFolder, and it sets strGroupPath to the root.
     If lbGroup.SelectedIndex = 0 Then
       '全件の時
+      strGroupPath = strFolderPath
     Else
       strGroupPath = strFolderPath + "\" + lbGroup.Text
     End If
@@ -438,11 +440,11 @@ Public Class frmMATBAT
         strBatPath = diGroup(lbBat.SelectedIndex) + "\" & strItm
         ' Only these extensions are shown as text. Other files show an empty box but keep
         ' strBatPath, so they can still be run.
-        If IO.Path.GetExtension(strBatPath) = ".txt" Or
-           IO.Path.GetExtension(strBatPath) = ".bat" Or
-           IO.Path.GetExtension(strBatPath) = ".cmd" Or
-           IO.Path.GetExtension(strBatPath) = ".reg" Or
-           IO.Path.GetExtension(strBatPath) = ".txt" Then
+        If LCase(IO.Path.GetExtension(strBatPath)) = ".txt" Or
+           LCase(IO.Path.GetExtension(strBatPath)) = ".bat" Or
+           LCase(IO.Path.GetExtension(strBatPath)) = ".cmd" Or
+           LCase(IO.Path.GetExtension(strBatPath)) = ".reg" Or
+           LCase(IO.Path.GetExtension(strBatPath)) = ".txt" Then
 
           ' Files are read and written as Shift-JIS, and the two must match or non-ASCII text will
           ' be garbled.
@@ -488,11 +490,11 @@ Public Class frmMATBAT
       strHistExecName = lstHistory.Item(lvHistory.SelectedIndices(0)).Split(New Char() {"?"c})(0)
       'ファイルの存在を確認　なければ空文字。
       If System.IO.File.Exists(hstFolderPath + "\" + tmp) Then
-        If IO.Path.GetExtension(tmp) = ".txt" Or
-           IO.Path.GetExtension(tmp) = ".bat" Or
-           IO.Path.GetExtension(tmp) = ".cmd" Or
-           IO.Path.GetExtension(tmp) = ".reg" Or
-           IO.Path.GetExtension(tmp) = ".txt" Then
+        If LCase(IO.Path.GetExtension(tmp)) = ".txt" Or
+           LCase(IO.Path.GetExtension(tmp)) = ".bat" Or
+           LCase(IO.Path.GetExtension(tmp)) = ".cmd" Or
+           LCase(IO.Path.GetExtension(tmp)) = ".reg" Or
+           LCase(IO.Path.GetExtension(tmp)) = ".txt" Then
           Dim sr As New System.IO.StreamReader(hstFolderPath + "\" + tmp,
           System.Text.Encoding.GetEncoding("Shift-JIS"))
           tboxBat.Text = sr.ReadToEnd()
@@ -533,8 +535,8 @@ Public Class frmMATBAT
     ' バッチのリストボックスでマウスが離された時
     If e.Button = Windows.Forms.MouseButtons.Right Then
       Dim intIdx As Integer = lbBat.IndexFromPoint(e.Location)
-      ' Delimiter rows get no context menu.
-      If Not intIdx = ListBox.NoMatches AndAlso lbBat.Items.Item(intIdx) = strDelimiter Then
+      ' Delimiter rows of the batch list get no context menu.
+      If sender Is lbBat AndAlso Not intIdx = ListBox.NoMatches AndAlso lbBat.Items.Item(intIdx) = strDelimiter Then
         '区分け線の場合、メニューを表示しない
         Exit Sub
       End If
@@ -582,7 +584,11 @@ Public Class frmMATBAT
   End Sub
 
   Private Sub SearchBat()
-    Call LoadFile(txtSearch.Text)
+    ' A search text with characters not allowed in paths matches no file, so the list stays empty.
+    Try
+      Call LoadFile(txtSearch.Text)
+    Catch ex As ArgumentException
+    End Try
     Call ChangeStatetboxBat(0, True)
     strBatPath = ""
     intEditFlg = 0
@@ -743,6 +749,7 @@ Public Class frmMATBAT
       'ファイル保存
       System.IO.File.WriteAllText(strResult, saveData, System.Text.Encoding.GetEncoding("Shift-JIS"))
       Call ChangeStatetboxBat(0, True)
+      intEditFlg = 0
     End If
     ' The list is reloaded even when the dialog returned no path.
     Call LoadFile()
@@ -1161,6 +1168,7 @@ Public Class frmMATBAT
       Dim strWW As String = DirectCast(sender, System.Windows.Forms.ListBox).Items(e.Index).ToString()
       e.Graphics.FillRectangle(tp2, e.Bounds)
       e.Graphics.DrawString(strWW, e.Font, tp, e.Bounds.X, e.Bounds.Y)
+      tp.Dispose()
       tp2.Dispose()
     End If
     e.DrawFocusRectangle()

@@ -81,6 +81,7 @@ Public Class wndSetting : Inherits clsWnd
         If win.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             txtFolderPath.Text = win.SelectedPath
         End If
+        win.Dispose()
     End Sub
 
     ''' <summary>多重起動を禁止する</summary>
@@ -116,8 +117,8 @@ Public Class wndSetting : Inherits clsWnd
             Return
         End If
 
-        '重複を登録しない
-        If lbExtension.FindStringExact(txtExtension.Text) = ListBox.NoMatches Then
+        '空欄と重複を登録しない
+        If Not txtExtension.Text = "" AndAlso lbExtension.FindStringExact(txtExtension.Text) = ListBox.NoMatches Then
             lbExtension.Items.Add(txtExtension.Text)
             txtExtension.Clear()
         End If

@@ -23,6 +23,7 @@ Public Class MainWindowTests : Inherits WindowTest
         Write("bat/g1/c.bat", "")
         Write("bat/g1/sub/d.bat", "")
         Write("bat/g2/e.bat", "")
+        Write("history/History.xml", "<root><History><xxxxxxx><history>a.bat?a.bat?t</history></xxxxxxx></History></root>")
         Open()
         Assert.Equal({"g1", "g2", "全件"}, Items(Main.lbGroup).OrderBy(Function(s) s))
         Dim all = Items(Main.lbBat)
@@ -35,6 +36,11 @@ Public Class MainWindowTests : Inherits WindowTest
         Main.cmbGroup.SelectedItem = "g2"
         Assert.Equal({"e.bat"}, Items(Main.lbBat))
         Main.cmbGroup.SelectedItem = "全件"
+        Assert.Equal(all, Items(Main.lbBat))
+
+        Main.lbGroup.SelectedItem = "g1"
+        Main.lvHistory.Items(0).Selected = True
+        Main.lbGroup.SelectedItem = "全件"
         Assert.Equal(all, Items(Main.lbBat))
     End Sub
 

@@ -81,6 +81,12 @@ Public Class RunTests : Inherits WindowTest
         Assert.DoesNotContain(first, Copies())
         Assert.Equal(Hello, File.ReadAllText(Path.Combine(Dir, "history", Copies().Last())))
         Assert.Equal(3, File.ReadAllLines(Path.Combine(Dir, "out.txt")).Length)
+
+        Main.lvHistory.Items(0).Selected = True
+        Main.btnModify.PerformClick()
+        Main.tboxBat.Text = "edited"
+        Answer(AddressOf Main.tsmSave.PerformClick, Sub(f) f.Close())
+        Assert.Equal(Hello, File.ReadAllText(Path.Combine(Dir, "history", Copies().Last())))
     End Sub
 
     <Fact>
