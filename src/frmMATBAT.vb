@@ -3,7 +3,7 @@ Imports System.ComponentModel
 
 Public Class frmMATBAT
 
-  'ファイルを開くときの関連付け
+  'バッチフォルダパス (グループのフォルダを置くルート)
   Public Shared strFolderPath As String = ""
 
   'exeのディレクトリ
@@ -367,7 +367,7 @@ Public Class frmMATBAT
 
   End Sub
 
-  Private Sub ListView1_DrawSubItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewSubItemEventArgs) Handles lvHistory.DrawSubItem
+  Private Sub lvHistory_DrawSubItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewSubItemEventArgs) Handles lvHistory.DrawSubItem
     '選択されたら背景描画
     If e.Item.Selected = True Then
       Dim s As String = e.SubItem.Text
@@ -387,7 +387,7 @@ Public Class frmMATBAT
   End Sub
 
 
-  Private Sub lbFolder_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbGroup.SelectedIndexChanged
+  Private Sub lbGroup_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbGroup.SelectedIndexChanged
     '選択に応じて変わるのは、履歴以外
     If Not intHistoryFlg = 1 Then
       Call ChangeStatetboxBat(0, True)
@@ -515,10 +515,9 @@ Public Class frmMATBAT
   End Sub
 
   ''' <summary>
-  ''' This handles MouseDown. It selects the row under the cursor on a right click, so the context
-  ''' menu acts on that row.
+  ''' Selects the row under the cursor on a right click, so the context menu acts on that row.
   ''' </summary>
-  Private Sub lbBat_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbBat.MouseDown
+  Private Sub lbBat_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbBat.MouseDown
     If e.Button = Windows.Forms.MouseButtons.Right Then
       '右クリックしたときに項目を選択
 

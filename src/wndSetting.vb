@@ -139,7 +139,7 @@ Public Class wndSetting : Inherits clsWnd
     End Sub
 
     ''' <summary>バッチリスト上でダブルクリック実行する</summary>
-    Private Sub lbDoubleClickExecn_Click() Handles labDoubleClickExec.Click
+    Private Sub labDoubleClickExec_Click() Handles labDoubleClickExec.Click
         Call btnDoubleClickExec_Click()
     End Sub
 
