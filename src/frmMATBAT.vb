@@ -484,18 +484,18 @@ Public Class frmMATBAT
       ' Rows in lvHistory are added in lstHistory order by LoadHistory, so the selected row index
       ' is used directly on lstHistory. Field 1 of the "name?file?time" entry is the copy's file
       ' name in the history folder, and field 0 is the batch name.
-      Dim tmp As String = lstHistory.Item(lvHistory.SelectedIndices(0)).Split(New Char() {"?"c})(1)
+      Dim strHistFileName As String = lstHistory.Item(lvHistory.SelectedIndices(0)).Split(New Char() {"?"c})(1)
       ' The batch name is kept so that running this entry again records it under the same name
       ' rather than under the timestamped copy's file name.
       strHistExecName = lstHistory.Item(lvHistory.SelectedIndices(0)).Split(New Char() {"?"c})(0)
       'ファイルの存在を確認　なければ空文字。
-      If System.IO.File.Exists(hstFolderPath + "\" + tmp) Then
-        If LCase(IO.Path.GetExtension(tmp)) = ".txt" Or
-           LCase(IO.Path.GetExtension(tmp)) = ".bat" Or
-           LCase(IO.Path.GetExtension(tmp)) = ".cmd" Or
-           LCase(IO.Path.GetExtension(tmp)) = ".reg" Or
-           LCase(IO.Path.GetExtension(tmp)) = ".txt" Then
-          Dim sr As New System.IO.StreamReader(hstFolderPath + "\" + tmp,
+      If System.IO.File.Exists(hstFolderPath + "\" + strHistFileName) Then
+        If LCase(IO.Path.GetExtension(strHistFileName)) = ".txt" Or
+           LCase(IO.Path.GetExtension(strHistFileName)) = ".bat" Or
+           LCase(IO.Path.GetExtension(strHistFileName)) = ".cmd" Or
+           LCase(IO.Path.GetExtension(strHistFileName)) = ".reg" Or
+           LCase(IO.Path.GetExtension(strHistFileName)) = ".txt" Then
+          Dim sr As New System.IO.StreamReader(hstFolderPath + "\" + strHistFileName,
           System.Text.Encoding.GetEncoding("Shift-JIS"))
           tboxBat.Text = sr.ReadToEnd()
           sr.Close()
@@ -506,7 +506,7 @@ Public Class frmMATBAT
         tboxBat.Clear()
       End If
 
-      strBatPath = hstFolderPath + "\" + tmp
+      strBatPath = hstFolderPath + "\" + strHistFileName
       intHistoryFlg = 1
       Call ChangeStatetboxBat(0)
       Call ChangeStateExecBtn(0)
@@ -646,18 +646,18 @@ Public Class frmMATBAT
     ' "全件" (strGroupPath equal to the root) first lists the top level of the root. It then lists
     ' every subfolder under the root at any depth, one section per folder.
     If strGroupPath = strFolderPath Then
-      Dim dirInfoExeFolder As New System.IO.DirectoryInfo(strFolderPath)
+      Dim dirInfoRoot As New System.IO.DirectoryInfo(strFolderPath)
       For Each strType As String In lstExtensions
         ' The search text is used as a file-name prefix. For example, "ab" with extension "bat"
         ' becomes the pattern "ab*.bat".
-        For Each File As System.IO.FileInfo In dirInfoExeFolder.GetFiles(inSearch + "*." + strType, System.IO.SearchOption.TopDirectoryOnly)
+        For Each File As System.IO.FileInfo In dirInfoRoot.GetFiles(inSearch + "*." + strType, System.IO.SearchOption.TopDirectoryOnly)
           ' The first file sets the current folder without adding a delimiter. Each later change
           ' of folder adds a delimiter row, and that row maps to "" in diGroup.
           If intIndex = 0 Then
-            strFolderName = dirInfoExeFolder.ToString
+            strFolderName = dirInfoRoot.ToString
           End If
-          If Not strFolderName = dirInfoExeFolder.ToString Then
-            strFolderName = dirInfoExeFolder.ToString
+          If Not strFolderName = dirInfoRoot.ToString Then
+            strFolderName = dirInfoRoot.ToString
             lbBat.Items.Add(strDelimiter)
             diGroup.Add(intIndex, "")
             intIndex = intIndex + 1
@@ -963,14 +963,15 @@ Public Class frmMATBAT
     '保存
     ' | をデリミタとする
     Dim strData As String = ""
-    ' wkb skips the separator before the first item, so the list is stored as "a|b|c".
+    ' blnAfterFirst is set after the first item, which gets no separator, so the list is stored as
+    ' "a|b|c".
     ' SetExecHistory splits it on the same "|" character.
-    Dim wkb As Boolean = False
+    Dim blnAfterFirst As Boolean = False
     For Each data As String In lstHistory
-      If wkb Then
+      If blnAfterFirst Then
         strData = strData + "|"
       End If
-      wkb = True
+      blnAfterFirst = True
       strData = strData + data
     Next
 
@@ -1152,23 +1153,23 @@ Public Class frmMATBAT
     e.DrawBackground()
     'ゼロ件は抜ける
     If e.Index > -1 Then
-      Dim tp As Brush = Nothing
-      Dim tp2 As Brush = Nothing
+      Dim brushText As Brush = Nothing
+      Dim brushBack As Brush = Nothing
       ' Unselected rows use the control's own colors. Selected rows use the passed pair, and
       ' callers pass Black as the text color.
       If (e.State And DrawItemState.Selected) <> DrawItemState.Selected Then
-        tp = New System.Drawing.SolidBrush(e.ForeColor)
-        tp2 = New System.Drawing.SolidBrush(e.BackColor)
+        brushText = New System.Drawing.SolidBrush(e.ForeColor)
+        brushBack = New System.Drawing.SolidBrush(e.BackColor)
       Else
-        tp = New System.Drawing.SolidBrush(inForeColor)
-        tp2 = New System.Drawing.SolidBrush(inBackColor)
+        brushText = New System.Drawing.SolidBrush(inForeColor)
+        brushBack = New System.Drawing.SolidBrush(inBackColor)
       End If
 
-      Dim strWW As String = DirectCast(sender, System.Windows.Forms.ListBox).Items(e.Index).ToString()
-      e.Graphics.FillRectangle(tp2, e.Bounds)
-      e.Graphics.DrawString(strWW, e.Font, tp, e.Bounds.X, e.Bounds.Y)
-      tp.Dispose()
-      tp2.Dispose()
+      Dim strItem As String = DirectCast(sender, System.Windows.Forms.ListBox).Items(e.Index).ToString()
+      e.Graphics.FillRectangle(brushBack, e.Bounds)
+      e.Graphics.DrawString(strItem, e.Font, brushText, e.Bounds.X, e.Bounds.Y)
+      brushText.Dispose()
+      brushBack.Dispose()
     End If
     e.DrawFocusRectangle()
   End Sub
