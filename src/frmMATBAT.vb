@@ -21,10 +21,10 @@ Public Class frmMATBAT
 
   Private intEditFlg As Integer = 0             ' 0:通常(閲覧のみ) 1:新規 2:編集  
   Private intHistoryFlg As Integer = 0          ' 0:通常 1:選択中の実行ファイルが履歴対象 
-  Private colorBackDefault = Color.Black        ' コントロールの背景色がnullの場合の初期値
-  Private colorTextDefault As Object = Color.Lime        ' コントロールの文字色がnullの場合の初期値  
-  Private colorBackEnabled As Object = Color.FromArgb(25, 53, 74)       ' コントロールの背景色が有効の場合の初期値     
-  Private colorTextEnabled As Object = Color.FromArgb(119, 255, 253)      ' コントロールの文字色が有効の場合の初期値    
+  Private colorBackDefault As Color = Color.Black        ' コントロールの背景色がnullの場合の初期値
+  Private colorTextDefault As Color = Color.Lime        ' コントロールの文字色がnullの場合の初期値  
+  Private colorBackEnabled As Color = Color.FromArgb(25, 53, 74)       ' コントロールの背景色が有効の場合の初期値     
+  Private colorTextEnabled As Color = Color.FromArgb(119, 255, 253)      ' コントロールの文字色が有効の場合の初期値    
 
   'Batファイル用キー Value フルパス
   Private diGroup As New Dictionary(Of String, String)
@@ -443,8 +443,7 @@ Public Class frmMATBAT
         If LCase(IO.Path.GetExtension(strBatPath)) = ".txt" Or
            LCase(IO.Path.GetExtension(strBatPath)) = ".bat" Or
            LCase(IO.Path.GetExtension(strBatPath)) = ".cmd" Or
-           LCase(IO.Path.GetExtension(strBatPath)) = ".reg" Or
-           LCase(IO.Path.GetExtension(strBatPath)) = ".txt" Then
+           LCase(IO.Path.GetExtension(strBatPath)) = ".reg" Then
 
           ' Files are read and written as Shift-JIS, and the two must match or non-ASCII text will
           ' be garbled.
@@ -493,8 +492,7 @@ Public Class frmMATBAT
         If LCase(IO.Path.GetExtension(strHistFileName)) = ".txt" Or
            LCase(IO.Path.GetExtension(strHistFileName)) = ".bat" Or
            LCase(IO.Path.GetExtension(strHistFileName)) = ".cmd" Or
-           LCase(IO.Path.GetExtension(strHistFileName)) = ".reg" Or
-           LCase(IO.Path.GetExtension(strHistFileName)) = ".txt" Then
+           LCase(IO.Path.GetExtension(strHistFileName)) = ".reg" Then
           Dim sr As New System.IO.StreamReader(hstFolderPath + "\" + strHistFileName,
           System.Text.Encoding.GetEncoding("Shift-JIS"))
           tboxBat.Text = sr.ReadToEnd()
@@ -908,7 +906,7 @@ Public Class frmMATBAT
     '履歴用xmlを読み込み、最終実行日、実行ファイルパスを保持する。
     'まず、読み込むあたり、何件格納されていてもすべて取得する。
     '選択中の設定読込
-    Dim hstTmp As New Dictionary(Of String, String)
+    Dim hstTmp As Dictionary(Of String, String)
     'パスの取得
     hstTmp = clsLibrary.comXML.ReadXML(hstPath, hstPName + "/" + hstREPID)
 
@@ -1030,8 +1028,6 @@ Public Class frmMATBAT
             End If
             'RegFileの場合
             If strEx = ".reg" Then
-              Dim p As New System.Diagnostics.Process()
-
               Try
                 Dim proc As Process = Diagnostics.Process.Start(strBatPath)
                 ' プロセスが終了するまで待機する
@@ -1129,14 +1125,13 @@ Public Class frmMATBAT
     Select Case inCD
       Case 0
         tboxBat.ReadOnly = True
-        ' DirectCast of Nothing to Color gives Color.Empty.
-        tboxBat.BackColor = DirectCast(IIf(colorBackDefault Is Nothing, Nothing, colorBackDefault), Color)
-        tboxBat.ForeColor = DirectCast(IIf(colorTextDefault Is Nothing, Nothing, colorTextDefault), Color)
+        tboxBat.BackColor = colorBackDefault
+        tboxBat.ForeColor = colorTextDefault
 
       Case 1
         tboxBat.ReadOnly = False
-        tboxBat.BackColor = DirectCast(IIf(colorBackEnabled Is Nothing, Nothing, colorBackEnabled), Color)
-        tboxBat.ForeColor = DirectCast(IIf(colorTextEnabled Is Nothing, Nothing, colorTextEnabled), Color)
+        tboxBat.BackColor = colorBackEnabled
+        tboxBat.ForeColor = colorTextEnabled
     End Select
   End Sub
 

@@ -52,7 +52,7 @@ Public Class wndSetting : Inherits clsWnd
         If btnDoubleClickExec.Text <> "" Then doubleClickExec = "1"
 
         Dim data As New Dictionary(Of String, String)
-        data.Add("extension", CStr(JoinListBoxItem(lbExtension)))
+        data.Add("extension", JoinListBoxItem(lbExtension))
         data.Add("folder", txtFolderPath.Text)
         ' Width and height are always saved as these fixed values.
         data.Add("width", "852")
@@ -144,7 +144,7 @@ Public Class wndSetting : Inherits clsWnd
     End Sub
 
     ''' <summary>ListBoxItem連結</summary>
-    Private Function JoinListBoxItem(ByVal inListBox As ListBox)
+    Private Function JoinListBoxItem(ByVal inListBox As ListBox) As String
         Dim strRet As String = ""
         Dim index As Integer = 0
         ' Items "bat" and "cmd" give "bat|cmd", the form InitDisp splits on "|".
