@@ -1065,7 +1065,7 @@ Public Class frmMATBAT
   End Sub
 
   Public Function RunBat(ByVal fileName As String,
-                         ByVal parentForm As Form, ByVal admin As Boolean) As String
+                         ByVal parentForm As Form, ByVal admin As Boolean) As DateTime
 
     Dim clsDate As DateTime
     Dim psi As New System.Diagnostics.ProcessStartInfo()
