@@ -54,13 +54,13 @@ Public Class wndSetting : Inherits clsWnd
         Dim data As New Dictionary(Of String, String)
         data.Add("extension", JoinListBoxItem(lbExtension))
         data.Add("folder", txtFolderPath.Text)
-        ' Width and height are always saved as these fixed values.
-        data.Add("width", "852")
-        data.Add("height", "533")
+        ' Width and height are always saved as the main window's initial size.
+        data.Add("width", frmMATBAT.wndSizeWidth)
+        data.Add("height", frmMATBAT.wndSizeHeight)
         data.Add("disMltFlg", disMltFlg)
         data.Add("doubleClickExec", doubleClickExec)
         data.Add("history", txtHISKB.Text)
-        Call comXML.WriteXML(frmMATBAT.cfgPath, "root/Setting", "xxxxxxx", data)
+        Call comXML.WriteXML(frmMATBAT.cfgPath, frmMATBAT.cfgPName, frmMATBAT.cfgREPID, data)
 
         ' Stays 0, as set in InitDisp, when the dialog closes any other way, so it shows whether
         ' the settings were saved.
